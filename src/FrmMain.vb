@@ -66,4 +66,8 @@ Public Class FrmMain
         End With
     End Sub
 
+    Private Sub EsciToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EsciToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
 End Class
