@@ -4,7 +4,16 @@
 Module Programma
 
     Private ReadOnly tests As New List(Of KeyValuePair(Of String, Action)) From {
-        Prova("the main form starts through My.Application with its title", AddressOf TestAvvio.FinestraPrincipale)
+        Prova("the main form starts through My.Application with its title", AddressOf TestAvvio.FinestraPrincipale),
+        Prova("a missing database gives the start-up message, not a crash", AddressOf TestDatabase.DatabaseMancante),
+        Prova("Visualizza lists verbs, moods and forms from the database", AddressOf TestDatabase.VisualizzaElenca),
+        Prova("a right-click edit changes one stored form", AddressOf TestDatabase.ModificaConTastoDestro),
+        Prova("Interroga finds a stored form and reports an unknown one", AddressOf TestDatabase.InterrogaTrovaENonTrova),
+        Prova("Inserimento stores five IMPERATIVO rows and one INFINITO row", AddressOf TestInserimento.TempoInserito),
+        Prova("Inserimento refuses missing data and a tense already stored", AddressOf TestInserimento.DatiMancantiEGiaInserito),
+        Prova("LeggiTesto ends in SpeakCompleted", AddressOf TestParla.LeggiTestoFinisce),
+        Prova("Arresta stops the reading", AddressOf TestParla.ArrestaFerma),
+        Prova("Esci closes the main form", AddressOf TestParla.EsciChiude)
     }
 
     Private Function Prova(nome As String, corpo As Action) As KeyValuePair(Of String, Action)
@@ -12,7 +21,11 @@ Module Programma
     End Function
 
     <STAThread>
-    Function Main() As Integer
+    Function Main(argomenti As String()) As Integer
+        If argomenti.Contains("--senza-db") Then
+            TestDatabase.AvvioSenzaDatabase()
+            Return 0
+        End If
         Dim riusciti As Integer = 0
         Dim falliti As Integer = 0
         For Each t In tests
@@ -26,6 +39,12 @@ Module Programma
             End Try
         Next
         Console.WriteLine(riusciti & " passed, " & falliti & " failed")
+        ' The program's windows are disposed here: Mono finalizing them at exit fails.
+        Dim moduli = Verbi_Bis.My.MyProject.Forms
+        For Each campo In moduli.GetType().GetFields(Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim f = TryCast(campo.GetValue(moduli), Form)
+            If f IsNot Nothing Then f.Dispose()
+        Next
         Return falliti
     End Function
 

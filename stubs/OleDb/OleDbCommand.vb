@@ -1,6 +1,5 @@
 ' Stand-in for the Access (ACE) OLE DB provider and System.Data.OleDb: a command turns the Access
 ' SQL it is given into SQLite's and runs it on the connection's SQLite database.
-Imports System.Text
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
@@ -37,7 +36,7 @@ Namespace Global.System.Data.OleDb
         ''' @p2, ... in the order it appears.
         ''' </summary>
         Friend Shared Function TraduciSql(sql As String, ByRef marcatori As Integer) As String
-            Dim risultato As New StringBuilder
+            Dim risultato As New Text.StringBuilder
             marcatori = 0
             Dim i As Integer = 0
             While i < sql.Length

@@ -1,7 +1,6 @@
 ' Stand-in for the Access (ACE) OLE DB provider and System.Data.OleDb, which Mono on Linux lacks.
 ' The connection reads the file named by "Data Source=" and hands all work to SQLite through
 ' Mono.Data.Sqlite. Only the members that the program calls are here.
-Imports System.IO
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
@@ -31,7 +30,7 @@ Namespace Global.System.Data.OleDb
                 Dim coppia As String() = parte.Split(New Char() {"="c}, 2)
                 If coppia.Length = 2 AndAlso coppia(0).Trim().Equals("Data Source", StringComparison.OrdinalIgnoreCase) Then
                     Dim percorso As String = coppia(1).Trim().Replace("|DataDirectory|", AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c))
-                    Return percorso.Replace("\"c, Path.DirectorySeparatorChar)
+                    Return percorso.Replace("\"c, IO.Path.DirectorySeparatorChar)
                 End If
             Next
             Throw New ArgumentException("No Data Source in the connection string")
@@ -42,7 +41,7 @@ Namespace Global.System.Data.OleDb
         ''' </summary>
         Public Sub Open()
             Dim percorso As String = PercorsoFile()
-            If Not File.Exists(percorso) Then Throw New FileNotFoundException("Database not found", percorso)
+            If Not IO.File.Exists(percorso) Then Throw New IO.FileNotFoundException("Database not found", percorso)
             Sqlite = New SqliteConnection("Data Source=" & percorso)
             Sqlite.Open()
         End Sub

@@ -4,22 +4,16 @@
 ' where the machine has a sound device (/dev/snd), or timed silently where it has none. Progress
 ' is reported word by word as that time goes on, and completion when it is over. Only the members
 ' that ClassePcParla calls are here.
-Imports System.Collections.ObjectModel
-Imports System.Diagnostics
-Imports System.Globalization
-Imports System.IO
-Imports System.Runtime.InteropServices
-Imports System.Threading
 
 Namespace Global.System.Speech.Synthesis
 
     Public Class VoiceInfo
         Public ReadOnly Property Name As String
-        Public ReadOnly Property Culture As CultureInfo
+        Public ReadOnly Property Culture As Globalization.CultureInfo
         ''' <summary>The language code that espeak-ng's -v option takes.</summary>
         Friend ReadOnly Codice As String
 
-        Friend Sub New(name As String, culture As CultureInfo, codice As String)
+        Friend Sub New(name As String, culture As Globalization.CultureInfo, codice As String)
             Me.Name = name
             Me.Culture = culture
             Me.Codice = codice
@@ -63,24 +57,24 @@ Namespace Global.System.Speech.Synthesis
 
         Private Const SIGCONT As Integer = 18
         Private Const SIGSTOP As Integer = 19
-        <DllImport("libc", EntryPoint:="kill")>
+        <Runtime.InteropServices.DllImport("libc", EntryPoint:="kill")>
         Private Shared Function InviaSegnale(pid As Integer, segnale As Integer) As Integer
         End Function
 
         Private Shared voci As List(Of VoiceInfo)
         Private voce As VoiceInfo
         ''' <summary>Events are raised where the synthesizer was made, as on the UI thread.</summary>
-        Private ReadOnly contesto As SynchronizationContext = If(SynchronizationContext.Current, New SynchronizationContext())
+        Private ReadOnly contesto As Threading.SynchronizationContext = If(Threading.SynchronizationContext.Current, New Threading.SynchronizationContext())
         Private ReadOnly blocco As New Object
         ''' <summary>Each queued text with its espeak-ng options and the cancel number it was queued under.</summary>
         Private ReadOnly cola As New Queue(Of Tuple(Of String, String, Integer))
         ''' <summary>Grows at each cancel; a text queued under an older number is cancelled.</summary>
         Private generazione As Integer
         Private inPausa As Boolean
-        Private lavoratore As Thread
+        Private lavoratore As Threading.Thread
 
-        Public Function GetInstalledVoices() As ReadOnlyCollection(Of InstalledVoice)
-            Return New ReadOnlyCollection(Of InstalledVoice)(Voices().Select(Function(v) New InstalledVoice(v)).ToList())
+        Public Function GetInstalledVoices() As Collections.ObjectModel.ReadOnlyCollection(Of InstalledVoice)
+            Return New Collections.ObjectModel.ReadOnlyCollection(Of InstalledVoice)(Voices().Select(Function(v) New InstalledVoice(v)).ToList())
         End Function
 
         ''' <summary>
@@ -95,8 +89,8 @@ Namespace Global.System.Speech.Synthesis
                     Dim campi As String() = riga.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
                     If campi.Length < 4 Then Continue For
                     Try
-                        lista.Add(New VoiceInfo(campi(3), CultureInfo.GetCultureInfo(campi(1)), campi(1)))
-                    Catch ex As CultureNotFoundException
+                        lista.Add(New VoiceInfo(campi(3), Globalization.CultureInfo.GetCultureInfo(campi(1)), campi(1)))
+                    Catch ex As Globalization.CultureNotFoundException
                     End Try
                 Next
                 voci = lista
@@ -114,7 +108,7 @@ Namespace Global.System.Speech.Synthesis
         ''' Without a chosen voice, the one of the user's language, as a system voice would be.
         ''' </summary>
         Private Function ArgomentiVoce() As String
-            Dim scelta As VoiceInfo = If(voce, Voices().FirstOrDefault(Function(v) v.Codice = CultureInfo.CurrentUICulture.TwoLetterISOLanguageName))
+            Dim scelta As VoiceInfo = If(voce, Voices().FirstOrDefault(Function(v) v.Codice = Globalization.CultureInfo.CurrentUICulture.TwoLetterISOLanguageName))
             Dim parole As Integer = CInt(175 * Math.Pow(3, Math.Max(-10, Math.Min(10, Rate)) / 10))
             Return If(scelta Is Nothing, "", "-v " & scelta.Codice & " ") & "-s " & parole & " -a " & Math.Max(0, Math.Min(100, Volume)) & " --stdin"
         End Function
@@ -123,7 +117,7 @@ Namespace Global.System.Speech.Synthesis
             SyncLock blocco
                 cola.Enqueue(Tuple.Create(textToSpeak, ArgomentiVoce(), generazione))
                 If lavoratore Is Nothing Then
-                    lavoratore = New Thread(AddressOf Lavora) With {.IsBackground = True}
+                    lavoratore = New Threading.Thread(AddressOf Lavora) With {.IsBackground = True}
                     lavoratore.Start()
                 End If
             End SyncLock
@@ -132,7 +126,7 @@ Namespace Global.System.Speech.Synthesis
         Public Sub SpeakAsyncCancelAll()
             SyncLock blocco
                 generazione += 1
-                Monitor.PulseAll(blocco)
+                Threading.Monitor.PulseAll(blocco)
             End SyncLock
         End Sub
 
@@ -145,7 +139,7 @@ Namespace Global.System.Speech.Synthesis
         Public Sub [Resume]()
             SyncLock blocco
                 inPausa = False
-                Monitor.PulseAll(blocco)
+                Threading.Monitor.PulseAll(blocco)
             End SyncLock
         End Sub
 
@@ -185,9 +179,9 @@ Namespace Global.System.Speech.Synthesis
             Dim durata As Double = (onda.Length - 44) / byteAlSecondo
             Dim parole As List(Of Integer) = Text.RegularExpressions.Regex.Matches(testo, "\S+").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Index).ToList()
 
-            Dim voceAlta As Process = Nothing
-            If Directory.Exists("/dev/snd") Then voceAlta = Avvia(argomenti, testo)
-            Dim orologio As Stopwatch = Stopwatch.StartNew()
+            Dim voceAlta As Diagnostics.Process = Nothing
+            If IO.Directory.Exists("/dev/snd") Then voceAlta = Avvia(argomenti, testo)
+            Dim orologio As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
             Dim detta As Integer = 0
             Dim fermo As Boolean = False
             Dim trascorso As Double
@@ -200,7 +194,7 @@ Namespace Global.System.Speech.Synthesis
                             If fermo Then orologio.Stop() Else orologio.Start()
                             If voceAlta IsNot Nothing AndAlso Not voceAlta.HasExited Then InviaSegnale(voceAlta.Id, If(fermo, SIGSTOP, SIGCONT))
                         End If
-                        Monitor.Wait(blocco, 20)
+                        Threading.Monitor.Wait(blocco, 20)
                     End SyncLock
                     trascorso = orologio.Elapsed.TotalSeconds
                     While detta < parole.Count AndAlso parole(detta) <= trascorso / durata * testo.Length
@@ -218,9 +212,9 @@ Namespace Global.System.Speech.Synthesis
             Return False
         End Function
 
-        Private Shared Function Avvia(argomenti As String, testo As String) As Process
-            Dim info As New ProcessStartInfo("espeak-ng", argomenti) With {.UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True}
-            Dim processo As Process = Process.Start(info)
+        Private Shared Function Avvia(argomenti As String, testo As String) As Diagnostics.Process
+            Dim info As New Diagnostics.ProcessStartInfo("espeak-ng", argomenti) With {.UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True}
+            Dim processo As Diagnostics.Process = Diagnostics.Process.Start(info)
             processo.StandardError.ReadToEndAsync()
             If testo IsNot Nothing Then
                 processo.StandardInput.Write(testo)
@@ -230,7 +224,7 @@ Namespace Global.System.Speech.Synthesis
         End Function
 
         Private Shared Function EseguiBinario(argomenti As String, testo As String) As Byte()
-            Using processo As Process = Avvia(argomenti, testo), uscita As New MemoryStream
+            Using processo As Diagnostics.Process = Avvia(argomenti, testo), uscita As New IO.MemoryStream
                 processo.StandardOutput.BaseStream.CopyTo(uscita)
                 processo.WaitForExit()
                 Return uscita.ToArray()

@@ -1,0 +1,100 @@
+' The database jobs: Visualizza, the edit of a stored form, Interroga, and a missing database.
+Module TestDatabase
+
+    ''' <summary>
+    ''' Opens Visualizza from the menu and waits for its timer to draw the first verb's forms.
+    ''' </summary>
+    Private Sub ApriVisualizza(azione As Action(Of Verbi_Bis.FrmVisualizza))
+        Dim menu = Principale().VisualizzaToolStripMenuItem
+        Esegui(Sub() menu.PerformClick(),
+               Function(f)
+                   Dim vista = TryCast(f, Verbi_Bis.FrmVisualizza)
+                   If vista Is Nothing OrElse Not vista.inizioVisualizza Then Return False
+                   azione(vista)
+                   vista.Close()
+                   Return True
+               End Function)
+    End Sub
+
+    ''' <summary>The stored form of one person of a tense, read through the program's own query.</summary>
+    Public Function Forma(verbo As String, modo As String, tempo As String, persona As String) As String
+        Verbi_Bis.InterrogazioniDB.CaricaTabelleDati(Verbi_Bis.InterrogazioniDB.TabellaDati, Verbi_Bis.InterrogazioniDB.Query.GiaInserito(verbo, modo, tempo), Verbi_Bis.My.MySettings.Default.StringaDiConnessione)
+        Return Verbi_Bis.InterrogazioniDB.TabellaDati.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CStr(r.Cells("PERSONA").Value) = persona).Select(Function(r) CStr(r.Cells("CONIUGATO").Value)).FirstOrDefault()
+    End Function
+
+    Public Sub VisualizzaElenca()
+        Dim verbi As New List(Of String), modi As New List(Of String), scelta As String() = Nothing, tu As String = Nothing
+        ApriVisualizza(Sub(vista)
+                           verbi = vista.cmbVerbi.Items.Cast(Of String)().OrderBy(Function(v) v).ToList()
+                           modi = vista.CmbModo.Items.Cast(Of String)().OrderBy(Function(m) m).ToList()
+                           scelta = {vista.cmbVerbi.Text, vista.CmbModo.Text, vista.CmbTempo.Text}
+                           tu = vista.LalbelTU.Text
+                       End Sub)
+        Verifica(verbi.SequenceEqual({"AMARE", "DORMIRE", "TEMERE"}), "verbs " & String.Join(",", verbi))
+        Verifica(modi.SequenceEqual({"IMPERATIVO", "INDICATIVO", "INFINITO"}), "moods " & String.Join(",", modi))
+        Verifica(tu = Forma(scelta(0), scelta(1), scelta(2), "TU"), "TU shows " & tu & " for " & String.Join(" ", scelta))
+    End Sub
+
+    Public Sub ModificaConTastoDestro()
+        Dim scelta As String() = Nothing, prima As String = Nothing, dopo As String = Nothing
+        ApriVisualizza(Sub(vista)
+                           scelta = {vista.cmbVerbi.Text, vista.CmbModo.Text, vista.CmbTempo.Text}
+                           prima = vista.LalbelTU.Text
+                           Premi(vista.LalbelTU, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                           Esegui(Sub() Premi(vista.contexModifica, "OnClick", EventArgs.Empty), Function(f) Scrivi(f, prima.ToLower() & "!"))
+                           dopo = vista.LalbelTU.Text
+                       End Sub)
+        Dim ancora As String = Nothing
+        ApriVisualizza(Sub(vista) ancora = vista.LalbelTU.Text)
+        Dim salvata = Forma(scelta(0), scelta(1), scelta(2), "TU")
+        Verbi_Bis.InterrogazioniDB.modificaDb(Verbi_Bis.My.MySettings.Default.StringaDiConnessione, prima, scelta(0), scelta(1), scelta(2), "TU")
+        Verifica(dopo = prima & "!" AndAlso ancora = dopo AndAlso salvata = dopo, prima & " > " & dopo & " > " & ancora & " > " & salvata)
+    End Sub
+
+    Public Sub InterrogaTrovaENonTrova()
+        Dim menu = Principale().InterrogaToolStripMenuItem
+        Dim trovato As Verbi_Bis.FrmInterrogazione = Nothing
+        Esegui(Sub() menu.PerformClick(),
+               Function(f)
+                   If TypeOf f Is Verbi_Bis.FrmInterrogazione Then
+                       trovato = f
+                       f.Close()
+                       Return True
+                   End If
+                   Return Scrivi(f, "temete")
+               End Function)
+        Verifica(trovato IsNot Nothing AndAlso trovato.VoceDelVerbo = "TEMERE" AndAlso trovato.Modo = "INDICATIVO" AndAlso trovato.Persona = "VOI", "found " & If(trovato Is Nothing, "nothing", trovato.VoceDelVerbo & " " & trovato.Persona))
+        Verifica(Messaggi.Count = 0, "messages " & String.Join("|", Messaggi))
+        Esegui(Sub() menu.PerformClick(), Function(f) Scrivi(f, "XYZ"))
+        Verifica(Messaggi.SequenceEqual({"Non presente in archivio!"}), "messages " & String.Join("|", Messaggi))
+    End Sub
+
+    ''' <summary>
+    ''' Run in a process of its own (see Programma): the program starts on a database file that
+    ''' is not there.
+    ''' </summary>
+    Public Sub AvvioSenzaDatabase()
+        Verbi_Bis.My.MySettings.Default.StringaDiConnessione = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=|DataDirectory|\DB\Manca.accdb"
+        Dim applicazione = Verbi_Bis.My.MyProject.Application
+        applicazione.SaveMySettingsOnExit = False
+        Dim titolo As String = Nothing
+        Esegui(Sub() applicazione.Run(New String() {}),
+               Function(f)
+                   ' The main window is left until the message, shown while it loads, is gone.
+                   If Messaggi.Count = 0 Then Return False
+                   titolo = f.Text
+                   f.Close()
+                   Return True
+               End Function)
+        Console.WriteLine(String.Join("|", Messaggi) & "|" & titolo)
+    End Sub
+
+    Public Sub DatabaseMancante()
+        Dim info As New Diagnostics.ProcessStartInfo("mono", """" & Reflection.Assembly.GetExecutingAssembly().Location & """ --senza-db") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim processo = Diagnostics.Process.Start(info)
+        If Not processo.WaitForExit(60000) Then processo.Kill()
+        Dim uscita As String = processo.StandardOutput.ReadToEnd()
+        Verifica(uscita.Trim() = "Impossibile connettersi al DB|VERBI Talnelin", "output " & uscita)
+    End Sub
+
+End Module

@@ -1,0 +1,65 @@
+' Inserimento: a verb's tense through FrmInserimento and FrmConiugazione into the database.
+Module TestInserimento
+
+    ''' <summary>
+    ''' Opens Inserimento from the menu, fills it and confirms; the forms given are typed into
+    ''' FrmConiugazione's visible boxes in order, and the messages shown are left in Messaggi.
+    ''' </summary>
+    Private Sub Inserisci(verbo As String, modo As String, tempo As String, ParamArray forme As String())
+        Dim menu = Principale().InserimentoToolStripMenuItem
+        Esegui(Sub() menu.PerformClick(),
+               Function(f)
+                   If TypeOf f Is Verbi_Bis.FrmInserimento Then
+                       Dim inserimento = DirectCast(f, Verbi_Bis.FrmInserimento)
+                       inserimento.TxtVerbo.Text = verbo
+                       inserimento.CmbConiugazione.SelectedIndex = 0
+                       inserimento.CmbModo.SelectedItem = modo
+                       inserimento.CmbTempo.SelectedItem = tempo
+                       inserimento.BeginInvoke(Sub()
+                                                   inserimento.BtConferma.PerformClick()
+                                                   inserimento.Close()
+                                               End Sub)
+                   ElseIf TypeOf f Is Verbi_Bis.FrmConiugazione Then
+                       Dim coniugazione = DirectCast(f, Verbi_Bis.FrmConiugazione)
+                       Dim caselle = {coniugazione.TxtIO, coniugazione.TxtTu, coniugazione.TxtEgli, coniugazione.TxtNoi, coniugazione.TxtVoi, coniugazione.TxtEssi}.Where(Function(c) c.Visible).ToList()
+                       For n As Integer = 0 To caselle.Count - 1
+                           caselle(n).Text = forme(n)
+                       Next
+                       coniugazione.BtSalva.PerformClick()
+                   End If
+                   Return True
+               End Function)
+    End Sub
+
+    Private Function Righe(verbo As String, modo As String, tempo As String) As Integer
+        Verbi_Bis.InterrogazioniDB.CaricaTabelleDati(Verbi_Bis.InterrogazioniDB.TabellaDati, Verbi_Bis.InterrogazioniDB.Query.GiaInserito(verbo, modo, tempo), Verbi_Bis.My.MySettings.Default.StringaDiConnessione)
+        Return Verbi_Bis.InterrogazioniDB.TabellaDati.Rows.Count
+    End Function
+
+    ''' <summary>Takes the rows of a tense out again, so that the test can run once more.</summary>
+    Private Sub Cancella(verbo As String, modo As String, tempo As String)
+        Righe(verbo, modo, tempo)
+        For Each riga In Verbi_Bis.InterrogazioniDB.TabellaDati.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells("ID").Value)).ToList()
+            Verbi_Bis.InterrogazioniDB.cancellaDalDb(Verbi_Bis.My.MySettings.Default.StringaDiConnessione, riga)
+        Next
+    End Sub
+
+    Public Sub TempoInserito()
+        Inserisci("CANTARE", "Modo IMPERATIVO", "Tempo PRESENTE", "CANTA", "CANTI", "CANTIAMO", "CANTATE", "CANTINO")
+        Inserisci("CANTARE", "Modo INFINITO", "Tempo PRESENTE", "CANTARE")
+        Dim imperativo = Righe("CANTARE", "IMPERATIVO", "PRESENTE"), infinito = Righe("CANTARE", "INFINITO", "PRESENTE")
+        Cancella("CANTARE", "IMPERATIVO", "PRESENTE")
+        Cancella("CANTARE", "INFINITO", "PRESENTE")
+        Verifica(imperativo = 5 AndAlso infinito = 1, "IMPERATIVO rows " & imperativo & ", INFINITO rows " & infinito)
+        Verifica(Messaggi.Count = 0, "messages " & String.Join("|", Messaggi))
+    End Sub
+
+    Public Sub DatiMancantiEGiaInserito()
+        Inserisci("  ", "Modo IMPERATIVO", "Tempo PRESENTE")
+        Verifica(Messaggi.SequenceEqual({"Dati mancanti"}), "empty verb: " & String.Join("|", Messaggi))
+        Inserisci("AMARE", "Modo IMPERATIVO", "Tempo PRESENTE", "X", "X", "X", "X", "X")
+        Verifica(Messaggi.Count = 1 AndAlso Messaggi(0) <> "Dati mancanti", "stored tense: " & String.Join("|", Messaggi))
+        Verifica(Righe("AMARE", "IMPERATIVO", "PRESENTE") = 5, "IMPERATIVO rows")
+    End Sub
+
+End Module

@@ -1,0 +1,42 @@
+' Reading aloud through ClassePcParla, and Esci.
+Module TestParla
+
+    ''' <summary>
+    ''' Reads a text through LeggiTesto, as Visualizza does, stopping it through Arresta after the
+    ''' given time when one is given; returns whether the reading ended cancelled, or Nothing if it
+    ''' had not ended within the time allowed.
+    ''' </summary>
+    Private Function Leggi(testo As String, Optional arrestaDopo As Integer = 0) As Boolean?
+        Dim parla As New Verbi_Bis.ClassePcParla
+        Dim sintetizzatore = DirectCast(GetType(Verbi_Bis.ClassePcParla).GetField("_Parla", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(parla), System.Speech.Synthesis.SpeechSynthesizer)
+        Dim esito As Boolean? = Nothing
+        AddHandler sintetizzatore.SpeakCompleted, Sub(s, e) esito = e.Cancelled
+        Dim orologio = Diagnostics.Stopwatch.StartNew()
+        parla.LeggiTesto(testo, Principale())
+        While esito Is Nothing AndAlso orologio.ElapsedMilliseconds < 15000
+            If arrestaDopo > 0 AndAlso orologio.ElapsedMilliseconds > arrestaDopo Then
+                parla.Arresta()
+                arrestaDopo = 0
+            End If
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return esito
+    End Function
+
+    Public Sub LeggiTestoFinisce()
+        Verifica(Leggi("amo") = False, "no completion")
+    End Sub
+
+    Public Sub ArrestaFerma()
+        Dim lungo As String = String.Join(" ", Enumerable.Repeat("noi amiamo, voi amate, essi amano", 20))
+        Verifica(Leggi(lungo, 500) = True, "not stopped")
+    End Sub
+
+    Public Sub EsciChiude()
+        Dim finestra = Principale()
+        finestra.EsciToolStripMenuItem.PerformClick()
+        Verifica(finestra.IsDisposed AndAlso Not Application.OpenForms.Cast(Of Form)().Contains(finestra), "main form still open")
+    End Sub
+
+End Module
