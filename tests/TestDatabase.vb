@@ -16,10 +16,15 @@ Module TestDatabase
                End Function)
     End Sub
 
-    ''' <summary>The stored form of one person of a tense, read through the program's own query.</summary>
-    Public Function Forma(verbo As String, modo As String, tempo As String, persona As String) As String
+    ''' <summary>The stored rows of a tense, read through the program's own query.</summary>
+    Public Function RigheDelTempo(verbo As String, modo As String, tempo As String) As List(Of DataGridViewRow)
         Verbi_Bis.InterrogazioniDB.CaricaTabelleDati(Verbi_Bis.InterrogazioniDB.TabellaDati, Verbi_Bis.InterrogazioniDB.Query.GiaInserito(verbo, modo, tempo), Verbi_Bis.My.MySettings.Default.StringaDiConnessione)
-        Return Verbi_Bis.InterrogazioniDB.TabellaDati.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CStr(r.Cells("PERSONA").Value) = persona).Select(Function(r) CStr(r.Cells("CONIUGATO").Value)).FirstOrDefault()
+        Return Verbi_Bis.InterrogazioniDB.TabellaDati.Rows.Cast(Of DataGridViewRow)().ToList()
+    End Function
+
+    ''' <summary>The stored form of one person of a tense.</summary>
+    Public Function Forma(verbo As String, modo As String, tempo As String, persona As String) As String
+        Return RigheDelTempo(verbo, modo, tempo).Where(Function(r) CStr(r.Cells("PERSONA").Value) = persona).Select(Function(r) CStr(r.Cells("CONIUGATO").Value)).FirstOrDefault()
     End Function
 
     Public Sub VisualizzaElenca()

@@ -31,15 +31,9 @@ Module TestInserimento
                End Function)
     End Sub
 
-    Private Function Righe(verbo As String, modo As String, tempo As String) As Integer
-        Verbi_Bis.InterrogazioniDB.CaricaTabelleDati(Verbi_Bis.InterrogazioniDB.TabellaDati, Verbi_Bis.InterrogazioniDB.Query.GiaInserito(verbo, modo, tempo), Verbi_Bis.My.MySettings.Default.StringaDiConnessione)
-        Return Verbi_Bis.InterrogazioniDB.TabellaDati.Rows.Count
-    End Function
-
     ''' <summary>Takes the rows of a tense out again, so that the test can run once more.</summary>
     Private Sub Cancella(verbo As String, modo As String, tempo As String)
-        Righe(verbo, modo, tempo)
-        For Each riga In Verbi_Bis.InterrogazioniDB.TabellaDati.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells("ID").Value)).ToList()
+        For Each riga In RigheDelTempo(verbo, modo, tempo).Select(Function(r) CInt(r.Cells("ID").Value)).ToList()
             Verbi_Bis.InterrogazioniDB.cancellaDalDb(Verbi_Bis.My.MySettings.Default.StringaDiConnessione, riga)
         Next
     End Sub
@@ -47,7 +41,7 @@ Module TestInserimento
     Public Sub TempoInserito()
         Inserisci("CANTARE", "Modo IMPERATIVO", "Tempo PRESENTE", "CANTA", "CANTI", "CANTIAMO", "CANTATE", "CANTINO")
         Inserisci("CANTARE", "Modo INFINITO", "Tempo PRESENTE", "CANTARE")
-        Dim imperativo = Righe("CANTARE", "IMPERATIVO", "PRESENTE"), infinito = Righe("CANTARE", "INFINITO", "PRESENTE")
+        Dim imperativo = RigheDelTempo("CANTARE", "IMPERATIVO", "PRESENTE").Count, infinito = RigheDelTempo("CANTARE", "INFINITO", "PRESENTE").Count
         Cancella("CANTARE", "IMPERATIVO", "PRESENTE")
         Cancella("CANTARE", "INFINITO", "PRESENTE")
         Verifica(imperativo = 5 AndAlso infinito = 1, "IMPERATIVO rows " & imperativo & ", INFINITO rows " & infinito)
@@ -59,7 +53,7 @@ Module TestInserimento
         Verifica(Messaggi.SequenceEqual({"Dati mancanti"}), "empty verb: " & String.Join("|", Messaggi))
         Inserisci("AMARE", "Modo IMPERATIVO", "Tempo PRESENTE", "X", "X", "X", "X", "X")
         Verifica(Messaggi.Count = 1 AndAlso Messaggi(0) <> "Dati mancanti", "stored tense: " & String.Join("|", Messaggi))
-        Verifica(Righe("AMARE", "IMPERATIVO", "PRESENTE") = 5, "IMPERATIVO rows")
+        Verifica(RigheDelTempo("AMARE", "IMPERATIVO", "PRESENTE").Count = 5, "IMPERATIVO rows")
     End Sub
 
 End Module
