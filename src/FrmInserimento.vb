@@ -3,6 +3,17 @@
 ' FrmConiugazione strips exactly those words before saving.
 Public Class FrmInserimento
 
+    Private Sub FrmInserimento_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        With Me
+            .FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
+            .MaximizeBox = False
+            .MinimizeBox = False
+            .Text = "INSERIMENTO"
+            .CenterToParent()
+            .Icon = FrmMain.Icon
+        End With
+    End Sub
+
     Private Sub BtConferma_Click(sender As Object, e As EventArgs) Handles BtConferma.Click
         TxtVerbo.Text = TxtVerbo.Text.Trim
         If TxtVerbo.Text = "" Or CmbConiugazione.SelectedIndex < 0 Or CmbModo.SelectedIndex < 0 Or CmbTempo.SelectedIndex < 0 Then
