@@ -13,6 +13,7 @@ Module Programma
         Prova("Inserimento refuses missing data and a tense already stored", AddressOf TestInserimento.DatiMancantiEGiaInserito),
         Prova("LeggiTesto ends in SpeakCompleted", AddressOf TestParla.LeggiTestoFinisce),
         Prova("Arresta stops the reading", AddressOf TestParla.ArrestaFerma),
+        Prova("the player window plays, pauses, resumes and ends at PLAY", AddressOf TestParla.LettorePlayPausaRiprendi),
         Prova("Esci closes the main form", AddressOf TestParla.EsciChiude)
     }
 

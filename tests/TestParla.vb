@@ -1,4 +1,4 @@
-' Reading aloud through ClassePcParla, and Esci.
+' Reading aloud through ClassePcParla, its player window, and Esci.
 Module TestParla
 
     ''' <summary>
@@ -31,6 +31,39 @@ Module TestParla
     Public Sub ArrestaFerma()
         Dim lungo As String = String.Join(" ", Enumerable.Repeat("noi amiamo, voi amate, essi amano", 20))
         Verifica(Leggi(lungo, 500) = True, "not stopped")
+    End Sub
+
+    ''' <summary>Lets the window's events run until the condition holds or the time is over.</summary>
+    Private Function Attendi(condizione As Func(Of Boolean), millisecondi As Integer) As Boolean
+        Dim orologio = Diagnostics.Stopwatch.StartNew()
+        While Not condizione() AndAlso orologio.ElapsedMilliseconds < millisecondi
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return condizione()
+    End Function
+
+    Public Sub LettorePlayPausaRiprendi()
+        Dim passi As New List(Of String)
+        Esegui(Sub() Call New Verbi_Bis.ClassePcParla().LeggiTesto1("io amo, tu ami, egli ama, noi amiamo, voi amate, essi amano", Principale()),
+               Function(f)
+                   If Not f.Text.StartsWith("Leggi File") Then Return False
+                   Dim pulsante = f.Controls.OfType(Of Button)().First(Function(b) b.Text = "PLAY")
+                   Dim barra = f.Controls.OfType(Of ProgressBar)().First()
+                   pulsante.PerformClick()
+                   passi.Add(pulsante.Text & If(Attendi(Function() barra.Value > 0, 10000), " moves", " still"))
+                   pulsante.PerformClick()
+                   Attendi(Function() False, 200)
+                   Dim fermo As Integer = barra.Value
+                   passi.Add(pulsante.Text & If(Attendi(Function() barra.Value <> fermo, 1000), " moves", " still"))
+                   pulsante.PerformClick()
+                   passi.Add(pulsante.Text & If(Attendi(Function() barra.Value <> fermo, 10000), " moves", " still"))
+                   Attendi(Function() pulsante.Text = "PLAY", 15000)
+                   passi.Add(pulsante.Text & If(barra.Value = barra.Maximum, " end", " " & barra.Value))
+                   f.Close()
+                   Return True
+               End Function)
+        Verifica(passi.SequenceEqual({"PAUSA moves", "RIPRENDI still", "PAUSA moves", "PLAY end"}), String.Join(", ", passi))
     End Sub
 
     Public Sub EsciChiude()
