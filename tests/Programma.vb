@@ -11,6 +11,7 @@ Module Programma
         Prova("Interroga finds a stored form and reports an unknown one", AddressOf TestDatabase.InterrogaTrovaENonTrova),
         Prova("Inserimento stores five IMPERATIVO rows and one INFINITO row", AddressOf TestInserimento.TempoInserito),
         Prova("Inserimento refuses missing data and a tense already stored", AddressOf TestInserimento.DatiMancantiEGiaInserito),
+        Prova("Verifica counts a wrong and an empty answer and shows only their forms", AddressOf TestVerifica.ErroriContatiERisposteMostrate),
         Prova("LeggiTesto ends in SpeakCompleted", AddressOf TestParla.LeggiTestoFinisce),
         Prova("Arresta stops the reading", AddressOf TestParla.ArrestaFerma),
         Prova("the player window plays, pauses, resumes and ends at PLAY", AddressOf TestParla.LettorePlayPausaRiprendi),
