@@ -9,6 +9,7 @@ Module Programma
         Prova("Visualizza lists verbs, moods and forms from the database", AddressOf TestDatabase.VisualizzaElenca),
         Prova("a right-click edit changes one stored form", AddressOf TestDatabase.ModificaConTastoDestro),
         Prova("Interroga finds a stored form and reports an unknown one", AddressOf TestDatabase.InterrogaTrovaENonTrova),
+        Prova("Cambia Data Base: the saved connection string brings another file's verbs", AddressOf TestDatabase.CambiaDataBase),
         Prova("Inserimento stores five IMPERATIVO rows and one INFINITO row", AddressOf TestInserimento.TempoInserito),
         Prova("Inserimento refuses missing data and a tense already stored", AddressOf TestInserimento.DatiMancantiEGiaInserito),
         Prova("Verifica counts a wrong and an empty answer and shows only their forms", AddressOf TestVerifica.ErroriContatiERisposteMostrate),

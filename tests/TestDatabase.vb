@@ -1,4 +1,5 @@
-' The database jobs: Visualizza, the edit of a stored form, Interroga, and a missing database.
+' The database jobs: Visualizza, the edit of a stored form, Interroga, Cambia Data Base, and a
+' missing database.
 Module TestDatabase
 
     ''' <summary>
@@ -72,6 +73,34 @@ Module TestDatabase
         Verifica(Messaggi.Count = 0, "messages " & String.Join("|", Messaggi))
         Esegui(Sub() menu.PerformClick(), Function(f) Scrivi(f, "XYZ"))
         Verifica(Messaggi.SequenceEqual({"Non presente in archivio!"}), "messages " & String.Join("|", Messaggi))
+    End Sub
+
+    ''' <summary>
+    ''' Cambia Data Base after its file dialog: the connection string of another file is saved in
+    ''' the settings, and once they are read again Visualizza lists that file's verbs.
+    ''' </summary>
+    Public Sub CambiaDataBase()
+        Dim file As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DB", "Altro.accdb")
+        Dim schema As String = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Verbi.sql")).Split(New String() {"INSERT"}, StringSplitOptions.None)(0)
+        IO.File.Delete(file)
+        Dim sqlite = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("sqlite3", """" & file & """") With {.UseShellExecute = False, .RedirectStandardInput = True})
+        sqlite.StandardInput.Write(schema & "INSERT INTO VERBI (VERBO, CONIUGAZIONE, MODO, TEMPO, PERSONA, CONIUGATO) VALUES ('VEDERE', 'SECONDA', 'INDICATIVO', 'PRESENTE', 'IO', 'VEDO'), ('PARTIRE', 'TERZA', 'INDICATIVO', 'PRESENTE', 'IO', 'PARTO');")
+        sqlite.StandardInput.Close()
+        sqlite.WaitForExit()
+        Dim impostazioni = Verbi_Bis.My.MySettings.Default
+        Dim prima As String = impostazioni.StringaDiConnessione
+        Dim verbi As New List(Of String)
+        Try
+            impostazioni.StringaDiConnessione = Verbi_Bis.InterrogazioniDB.DammiStringaConnessione(file)
+            impostazioni.Save()
+            impostazioni.Reload()
+            ApriVisualizza(Sub(vista) verbi = vista.cmbVerbi.Items.Cast(Of String)().OrderBy(Function(v) v).ToList())
+        Finally
+            impostazioni.StringaDiConnessione = prima
+            impostazioni.Save()
+            IO.File.Delete(file)
+        End Try
+        Verifica(verbi.SequenceEqual({"PARTIRE", "VEDERE"}), "verbs " & String.Join(",", verbi))
     End Sub
 
     ''' <summary>
