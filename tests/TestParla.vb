@@ -1,6 +1,16 @@
 ' Reading aloud through ClassePcParla, its player window, and Esci.
 Module TestParla
 
+    ''' <summary>Lets the window's events run until the condition holds or the time is over.</summary>
+    Private Function Attendi(condizione As Func(Of Boolean), millisecondi As Integer) As Boolean
+        Dim orologio = Diagnostics.Stopwatch.StartNew()
+        While Not condizione() AndAlso orologio.ElapsedMilliseconds < millisecondi
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return condizione()
+    End Function
+
     ''' <summary>
     ''' Reads a text through LeggiTesto, as Visualizza does, stopping it through Arresta after the
     ''' given time when one is given; returns whether the reading ended cancelled, or Nothing if it
@@ -11,16 +21,9 @@ Module TestParla
         Dim sintetizzatore = DirectCast(GetType(Verbi_Bis.ClassePcParla).GetField("_Parla", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(parla), System.Speech.Synthesis.SpeechSynthesizer)
         Dim esito As Boolean? = Nothing
         AddHandler sintetizzatore.SpeakCompleted, Sub(s, e) esito = e.Cancelled
-        Dim orologio = Diagnostics.Stopwatch.StartNew()
         parla.LeggiTesto(testo, Principale())
-        While esito Is Nothing AndAlso orologio.ElapsedMilliseconds < 15000
-            If arrestaDopo > 0 AndAlso orologio.ElapsedMilliseconds > arrestaDopo Then
-                parla.Arresta()
-                arrestaDopo = 0
-            End If
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
+        If arrestaDopo > 0 AndAlso Not Attendi(Function() esito IsNot Nothing, arrestaDopo) Then parla.Arresta()
+        Attendi(Function() esito IsNot Nothing, 15000)
         Return esito
     End Function
 
@@ -32,16 +35,6 @@ Module TestParla
         Dim lungo As String = String.Join(" ", Enumerable.Repeat("noi amiamo, voi amate, essi amano", 20))
         Verifica(Leggi(lungo, 500) = True, "not stopped")
     End Sub
-
-    ''' <summary>Lets the window's events run until the condition holds or the time is over.</summary>
-    Private Function Attendi(condizione As Func(Of Boolean), millisecondi As Integer) As Boolean
-        Dim orologio = Diagnostics.Stopwatch.StartNew()
-        While Not condizione() AndAlso orologio.ElapsedMilliseconds < millisecondi
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Return condizione()
-    End Function
 
     Public Sub LettorePlayPausaRiprendi()
         Dim passi As New List(Of String)
