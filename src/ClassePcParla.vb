@@ -96,8 +96,8 @@ Public Class ClassePcParla
             .Height = 10
             .Minimum = 0
             ' Reaching this maximum counts as the end of the text: a 1000 character text gives a
-            ' range of 0 to 989.
-            .Maximum = StringaDaLeggere.Length - 11
+            ' range of 0 to 989, and one of 11 characters or fewer a range of 0 to 0.
+            .Maximum = Math.Max(StringaDaLeggere.Length - 11, 0)
             .Value = 0
             ' With the 700 pixel form the bar is 560 pixels wide, which centers it at X = 70
             ' before SpostaSottoDi moves it.
@@ -330,8 +330,9 @@ Public Class ClassePcParla
         Indice = 0
     End Sub
     ''' <summary>
-    ''' The button caption is the state. PLAY always starts the full text from offset 0, and PAUSA
-    ''' and RIPRENDI toggle the synthesizer's pause.
+    ''' The button caption is the state. PLAY always starts the full text from offset 0, ending a
+    ''' pause that STOP or a skip to the end left behind, and PAUSA and RIPRENDI toggle the
+    ''' synthesizer's pause.
     ''' </summary>
     Private Sub BtPausaSchiacciato(ByVal sender As Object, ByVal e As System.EventArgs)
         If sender.text = "PAUSA" Then
@@ -343,6 +344,7 @@ Public Class ClassePcParla
         ElseIf sender.text = "PLAY" Then
             sender.text = "PAUSA"
             Parla.SpeakAsyncCancelAll()
+            Parla.Resume()
             ' Rate is an integer, so the caption is converted and rounded: 0.000001 to 0.500 give
             ' 0, 0.600 to 1.000 give 1, then 2, 3 and 4.
             Parla.Rate = CmbRate.SelectedItem
@@ -350,7 +352,7 @@ Public Class ClassePcParla
             Parla.SelectVoice(DammiNomeLingua)
             With Barra
                 .Value = 0
-                .Maximum = StringaDaLeggere.Length - 11
+                .Maximum = Math.Max(StringaDaLeggere.Length - 11, 0)
             End With
             Indice = 0
             Parla.SpeakAsync(StringaDaLeggere)
@@ -456,14 +458,15 @@ Public Class ClassePcParla
         Parla.SpeakAsyncCancelAll()
     End Sub
     ''' <summary>
-    ''' Pauses speech while the slider is dragged. On release the label text changes, and its
-    ''' TextChanged handler calls Riparti, which restarts from the bar with the new volume.
+    ''' Pauses speech while the slider is dragged. On release speech goes on unless the player was
+    ''' paused (RIPRENDI), and the label text changes; its TextChanged handler calls Riparti, which
+    ''' restarts from the bar with the new volume.
     ''' </summary>
     Private Sub VolumeTalnelin_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles VolumeTalnelin.MouseDown
         Parla.Pause()
     End Sub
     Private Sub VolumeTalnelin_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles VolumeTalnelin.MouseUp
-        Parla.Resume()
+        If BtPausa.Text <> "RIPRENDI" Then Parla.Resume()
         LbVolumeAttuale.Text = VolumeTalnelin.Value
     End Sub
 

@@ -38,9 +38,10 @@ Public Class FrmConiugazione
   End Sub
   Private Sub BtSalva_Click(sender As Object, e As EventArgs) Handles BtSalva.Click
     If possoSalvare() Then
+      Dim nonSalvati As String = ""
       ' For example, "Modo INDICATIVO" becomes "INDICATIVO" once the word is removed and the
       ' result trimmed.
-      MConiugazione = MConiugazione.Replace("coniugazione", "")
+      MConiugazione = MConiugazione.Replace("coniugazione", "").Trim()
       MModo = MModo.Replace("Modo", "").Trim()
       MTempo = MTempo.Replace("Tempo", "").Trim()
 
@@ -58,14 +59,15 @@ Public Class FrmConiugazione
 
         Exit Sub
       Else
-        ' Each insert has its own Try with a discarded error, so a failure for one person does not
-        ' stop the rest.
+        ' Each insert has its own Try, so a failure for one person does not stop the rest; the
+        ' persons not saved are named in one message before the form closes.
         Try
           With My.Settings
             ' The person value is the label's Text, so renaming a label changes what is stored.
             inserisciNelDb(.StringaDiConnessione, MVerbo, MConiugazione, MModo, MTempo, Label1.Text, TxtIO.Text)
           End With
         Catch ex As Exception
+          nonSalvati &= " " & Label1.Text
 
         End Try
 
@@ -75,6 +77,7 @@ Public Class FrmConiugazione
           inserisciNelDb(.StringaDiConnessione, MVerbo, MConiugazione, MModo, MTempo, Label2.Text, TxtTu.Text)
         End With
       Catch ex As Exception
+        nonSalvati &= " " & Label2.Text
 
       End Try
       Try
@@ -82,6 +85,7 @@ Public Class FrmConiugazione
           inserisciNelDb(My.Settings.StringaDiConnessione, MVerbo, MConiugazione, MModo, MTempo, Label3.Text, TxtEgli.Text)
         End With
       Catch ex As Exception
+        nonSalvati &= " " & Label3.Text
 
       End Try
       Try
@@ -89,6 +93,7 @@ Public Class FrmConiugazione
           inserisciNelDb(.StringaDiConnessione, MVerbo, MConiugazione, MModo, MTempo, Label4.Text, TxtNoi.Text)
         End With
       Catch ex As Exception
+        nonSalvati &= " " & Label4.Text
 
       End Try
       Try
@@ -96,6 +101,7 @@ Public Class FrmConiugazione
           inserisciNelDb(.StringaDiConnessione, MVerbo, MConiugazione, MModo, MTempo, Label5.Text, TxtVoi.Text)
         End With
       Catch ex As Exception
+        nonSalvati &= " " & Label5.Text
 
       End Try
       Try
@@ -104,8 +110,10 @@ Public Class FrmConiugazione
         End With
 
       Catch ex As Exception
+        nonSalvati &= " " & Label6.Text
 
       End Try
+      If nonSalvati <> "" Then MsgBox("Dati non salvati:" & nonSalvati)
       My.Application.DoEvents()
       Me.Close()
     Else

@@ -86,14 +86,14 @@ Public Class FrmVerifica
     End Sub
 
     ''' <summary>
-    ''' Walks backwards so each RemoveAt does not shift indices still to visit; index 0 is never
-    ''' reached, and given the designer order that is LbTempo. MenuStrip1 is kept by name.
+    ''' Walks backwards so each Dispose, which also removes the control, does not shift indices
+    ''' still to visit; index 0 is never reached, and given the designer order that is LbTempo. MenuStrip1 is kept by name.
     ''' </summary>
     Private Sub svuotaTutto()
         Try
             For MyCOntrol = Me.Controls.Count - 1 To 1 Step -1
                 If Not Controls(MyCOntrol).Name = MenuStrip1.Name Then
-                    Me.Controls.RemoveAt(MyCOntrol)
+                    Me.Controls(MyCOntrol).Dispose()
                 End If
             Next
         Catch ex As Exception
@@ -166,17 +166,16 @@ Public Class FrmVerifica
                 .Location = New Point(Me.Width / 2 - (.Width / 2) - 10, InterV * i + (.Height * i))
             End With
 
-            ' Draws come from 1..NbRow, so the row at index 0 is never drawn; if NbRow is 1 or
-            ' less, RandomRow stays 0 and row 0 is used.
+            ' Draws come from 0..NbRow, every row of the table; if NbRow is 1 or less, RandomRow
+            ' stays 0 and row 0 is used.
             Dim NbRow = InterrogazioniDB.TabellaDati.Rows.Count - 1
             Dim RandomRow As Integer
             If NbRow > 1 Then
                 Randomize()
-                ' Redraws until the row is unused, so the table must have at least Npannelli
-                ' distinct rows in 1..NbRow for this loop to end.
+                ' Redraws until the row is unused; once every row is used, a row is asked again.
                 Do
-                    RandomRow = CInt(Int((NbRow) * Rnd() + 1))
-                Loop While mylistaRandom.Contains(RandomRow)
+                    RandomRow = CInt(Int((NbRow + 1) * Rnd()))
+                Loop While mylistaRandom.Contains(RandomRow) And mylistaRandom.Count <= NbRow
                 mylistaRandom.Add(RandomRow)
             End If
 

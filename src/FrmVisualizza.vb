@@ -288,6 +288,10 @@ Public Class FrmVisualizza
                 Select Case CmbModo.SelectedItem
                     Case "IMPERATIVO"
                         LabelIO.Visible = False
+                        LalbelTU.Visible = True
+                        LabelNOI.Visible = True
+                        LabelVOI.Visible = True
+                        LabelESSI.Visible = True
                         Label1.Visible = False
                         Label2.Visible = True
                         Label4.Visible = True

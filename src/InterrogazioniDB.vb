@@ -55,8 +55,8 @@ Module InterrogazioniDB
     Public NomeTabella As String = dammiNomeTabellaDb(My.Settings.StringaDiConnessione)
     Public queryTitolo As String = "SELECT * FROM [" & NomeTabella & "] WHERE [PERSONA] = 'IO'"
     ''' <summary>
-    ''' Ends mid-condition: callers append a quoted value and the closing parenthesis, so
-    ''' RacDaCercare A gives ... WHERE (Raccoglitore = 'A').
+    ''' Ends mid-condition: callers append a parameter marker and the closing parenthesis, so
+    ''' RacDaCercare A gives ... WHERE (Raccoglitore = ?) with A as the value.
     ''' </summary>
     Public queryRaccoglitore As String = "SELECT * FROM [" & NomeTabella & "] WHERE (Raccoglitore = "
 
@@ -154,6 +154,7 @@ Module InterrogazioniDB
         oleDbDataAdper.Fill(ds, nomeTabella)
         oleDbDataAdper.Update(ds, nomeTabella)
         ds.AcceptChanges()
+        oleDbConn.Close()
 
         Dim valore As String
         Try
@@ -196,7 +197,8 @@ Module InterrogazioniDB
 
     ''' <summary>
     ''' On a failed table lookup, sets ErroreConnessioneDB and returns without touching the grid.
-    ''' Otherwise it binds the rows that queryTitolo selects, which are those with PERSONA IO.
+    ''' Otherwise it binds the rows that query selects, with RacDaCercare as the value of its
+    ''' closing marker when one is given.
     ''' </summary>
     Public Sub caricaDataGridView(ByRef Tabella As DataGridView, ByVal query As String, ByRef stringaDiConnessione As String, Optional ByVal RacDaCercare As String = "")
         AggiornaQuery(stringaDiConnessione)
@@ -205,11 +207,12 @@ Module InterrogazioniDB
             Exit Sub
         End If
         If RacDaCercare <> "" Then
-            query &= "'" & RacDaCercare & "')"
+            query &= "?)"
         End If
         Dim oleDbConn As New OleDbConnection(stringaDiConnessione)
         oleDbConn.Open()
-        Dim oleDbComm As New OleDbCommand(queryTitolo, oleDbConn)
+        Dim oleDbComm As New OleDbCommand(query, oleDbConn)
+        If RacDaCercare <> "" Then oleDbComm.Parameters.AddWithValue("@A", RacDaCercare)
 
         Dim oleDbDataAdper As New OleDbDataAdapter
         oleDbDataAdper.SelectCommand = oleDbComm
@@ -298,12 +301,10 @@ Module InterrogazioniDB
         Try
             oleDbConn.Open()
         Catch ex As Exception
-            ' Failures alternate. The first failure shows a message, sets the flag and returns
-            ' ERRORE. A following failure, while the flag is still set, clears the flag and
-            ' returns an empty string with no message.
+            ' The first failure shows a message, sets the flag and returns ERRORE. A following
+            ' failure, while the flag is still set, returns ERRORE with no message.
             If ErroreConnessioneDB Then
-                ErroreConnessioneDB = False
-                Return ""
+                Return "ERRORE"
             End If
             MsgBox("Impossibile connettersi al DB")
             ErroreConnessioneDB = True

@@ -13,9 +13,10 @@ Module Programma
         Prova("Inserimento stores five IMPERATIVO rows and one INFINITO row", AddressOf TestInserimento.TempoInserito),
         Prova("Inserimento refuses missing data and a tense already stored", AddressOf TestInserimento.DatiMancantiEGiaInserito),
         Prova("Verifica counts a wrong and an empty answer and shows only their forms", AddressOf TestVerifica.ErroriContatiERisposteMostrate),
+        Prova("Verifica asks ten questions of a table of six rows", AddressOf TestVerifica.PiuDomandeCheRighe),
         Prova("LeggiTesto ends in SpeakCompleted", AddressOf TestParla.LeggiTestoFinisce),
         Prova("Arresta stops the reading", AddressOf TestParla.ArrestaFerma),
-        Prova("the player window plays, pauses, resumes and ends at PLAY", AddressOf TestParla.LettorePlayPausaRiprendi),
+        Prova("the player window plays, pauses, resumes, ends at PLAY and plays again after STOP", AddressOf TestParla.LettorePlayPausaRiprendi),
         Prova("Esci closes the main form", AddressOf TestParla.EsciChiude)
     }
 
@@ -25,6 +26,10 @@ Module Programma
 
     <STAThread>
     Function Main(argomenti As String()) As Integer
+        If argomenti.Contains("--sei-righe") Then
+            TestVerifica.DieciDomandeSuSeiRighe()
+            Return 0
+        End If
         If argomenti.Contains("--senza-db") Then
             TestDatabase.AvvioSenzaDatabase()
             Return 0

@@ -2,6 +2,8 @@
 ' missing database.
 Module TestDatabase
 
+    Private Const Manca As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=|DataDirectory|\DB\Manca.accdb"
+
     ''' <summary>
     ''' Opens Visualizza from the menu and waits for its timer to draw the first verb's forms.
     ''' </summary>
@@ -28,17 +30,48 @@ Module TestDatabase
         Return RigheDelTempo(verbo, modo, tempo).Where(Function(r) CStr(r.Cells("PERSONA").Value) = persona).Select(Function(r) CStr(r.Cells("CONIUGATO").Value)).FirstOrDefault()
     End Function
 
+    ''' <summary>Runs SQL on a database file through sqlite3.</summary>
+    Public Sub Sqlite(file As String, sql As String)
+        Dim processo = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("sqlite3", """" & file & """") With {.UseShellExecute = False, .RedirectStandardInput = True})
+        processo.StandardInput.Write(sql)
+        processo.StandardInput.Close()
+        processo.WaitForExit()
+    End Sub
+
+    ''' <summary>A new file in DB with the program's table and the given rows; returns its path.</summary>
+    Public Function CreaDataBase(nome As String, righe As String) As String
+        Dim file As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DB", nome)
+        Dim schema As String = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Verbi.sql")).Split(New String() {"INSERT"}, StringSplitOptions.None)(0)
+        IO.File.Delete(file)
+        Sqlite(file, schema & "INSERT INTO VERBI (VERBO, CONIUGAZIONE, MODO, TEMPO, PERSONA, CONIUGATO) VALUES " & righe & ";")
+        Return file
+    End Function
+
+    ''' <summary>Runs this test program again with one argument; returns what it printed.</summary>
+    Public Function Processo(argomento As String) As String
+        Dim info As New Diagnostics.ProcessStartInfo("mono", """" & Reflection.Assembly.GetExecutingAssembly().Location & """ " & argomento) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim avviato = Diagnostics.Process.Start(info)
+        If Not avviato.WaitForExit(60000) Then avviato.Kill()
+        Return avviato.StandardOutput.ReadToEnd().Trim()
+    End Function
+
     Public Sub VisualizzaElenca()
-        Dim verbi As New List(Of String), modi As New List(Of String), scelta As String() = Nothing, tu As String = Nothing
+        Dim verbi As New List(Of String), modi As New List(Of String), scelta As String() = Nothing, tu As String = Nothing, imperativo As String = Nothing
         ApriVisualizza(Sub(vista)
                            verbi = vista.cmbVerbi.Items.Cast(Of String)().OrderBy(Function(v) v).ToList()
                            modi = vista.CmbModo.Items.Cast(Of String)().OrderBy(Function(m) m).ToList()
                            scelta = {vista.cmbVerbi.Text, vista.CmbModo.Text, vista.CmbTempo.Text}
                            tu = vista.LalbelTU.Text
+                           ' The imperative after the infinitive, which shows one form alone.
+                           vista.cmbVerbi.SelectedItem = "AMARE"
+                           vista.CmbModo.SelectedItem = "INFINITO"
+                           vista.CmbModo.SelectedItem = "IMPERATIVO"
+                           imperativo = String.Join(",", {vista.LabelIO, vista.LalbelTU, vista.LabelEGLI, vista.LabelNOI, vista.LabelVOI, vista.LabelESSI}.Where(Function(l) l.Visible).Select(Function(l) l.Text))
                        End Sub)
         Verifica(verbi.SequenceEqual({"AMARE", "DORMIRE", "TEMERE"}), "verbs " & String.Join(",", verbi))
         Verifica(modi.SequenceEqual({"IMPERATIVO", "INDICATIVO", "INFINITO"}), "moods " & String.Join(",", modi))
         Verifica(tu = Forma(scelta(0), scelta(1), scelta(2), "TU"), "TU shows " & tu & " for " & String.Join(" ", scelta))
+        Verifica(imperativo = "AMA,AMI,AMIAMO,AMATE,AMINO", "IMPERATIVO shows " & imperativo)
     End Sub
 
     Public Sub ModificaConTastoDestro()
@@ -80,13 +113,7 @@ Module TestDatabase
     ''' the settings, and once they are read again Visualizza lists that file's verbs.
     ''' </summary>
     Public Sub CambiaDataBase()
-        Dim file As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DB", "Altro.accdb")
-        Dim schema As String = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Verbi.sql")).Split(New String() {"INSERT"}, StringSplitOptions.None)(0)
-        IO.File.Delete(file)
-        Dim sqlite = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("sqlite3", """" & file & """") With {.UseShellExecute = False, .RedirectStandardInput = True})
-        sqlite.StandardInput.Write(schema & "INSERT INTO VERBI (VERBO, CONIUGAZIONE, MODO, TEMPO, PERSONA, CONIUGATO) VALUES ('VEDERE', 'SECONDA', 'INDICATIVO', 'PRESENTE', 'IO', 'VEDO'), ('PARTIRE', 'TERZA', 'INDICATIVO', 'PRESENTE', 'IO', 'PARTO');")
-        sqlite.StandardInput.Close()
-        sqlite.WaitForExit()
+        Dim file As String = CreaDataBase("Altro.accdb", "('VEDERE', 'SECONDA', 'INDICATIVO', 'PRESENTE', 'IO', 'VEDO'), ('PARTIRE', 'TERZA', 'INDICATIVO', 'PRESENTE', 'IO', 'PARTO')")
         Dim impostazioni = Verbi_Bis.My.MySettings.Default
         Dim prima As String = impostazioni.StringaDiConnessione
         Dim verbi As New List(Of String)
@@ -108,7 +135,7 @@ Module TestDatabase
     ''' is not there.
     ''' </summary>
     Public Sub AvvioSenzaDatabase()
-        Verbi_Bis.My.MySettings.Default.StringaDiConnessione = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=|DataDirectory|\DB\Manca.accdb"
+        Verbi_Bis.My.MySettings.Default.StringaDiConnessione = Manca
         Dim applicazione = Verbi_Bis.My.MyProject.Application
         applicazione.SaveMySettingsOnExit = False
         Dim titolo As String = Nothing
@@ -124,11 +151,15 @@ Module TestDatabase
     End Sub
 
     Public Sub DatabaseMancante()
-        Dim info As New Diagnostics.ProcessStartInfo("mono", """" & Reflection.Assembly.GetExecutingAssembly().Location & """ --senza-db") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Dim processo = Diagnostics.Process.Start(info)
-        If Not processo.WaitForExit(60000) Then processo.Kill()
-        Dim uscita As String = processo.StandardOutput.ReadToEnd()
-        Verifica(uscita.Trim() = "Impossibile connettersi al DB|VERBI Talnelin", "output " & uscita)
+        Dim uscita As String = Processo("--senza-db")
+        Verifica(uscita = "Impossibile connettersi al DB|VERBI Talnelin", "output " & uscita)
+        ' A second failed lookup still names the error, with no second message.
+        Dim nomi As New List(Of String)
+        Esegui(Sub()
+                   nomi.Add(Verbi_Bis.InterrogazioniDB.dammiNomeTabellaDb(Manca))
+                   nomi.Add(Verbi_Bis.InterrogazioniDB.dammiNomeTabellaDb(Manca))
+               End Sub)
+        Verifica(String.Join("|", nomi) = "ERRORE|ERRORE" AndAlso Messaggi.Count = 1, "tables " & String.Join("|", nomi) & ", messages " & Messaggi.Count)
     End Sub
 
 End Module

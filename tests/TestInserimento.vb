@@ -25,7 +25,7 @@ Module TestInserimento
                        For n As Integer = 0 To caselle.Count - 1
                            caselle(n).Text = forme(n)
                        Next
-                       coniugazione.BtSalva.PerformClick()
+                       coniugazione.BeginInvoke(Sub() coniugazione.BtSalva.PerformClick())
                    End If
                    Return True
                End Function)
@@ -54,6 +54,17 @@ Module TestInserimento
         Inserisci("AMARE", "Modo IMPERATIVO", "Tempo PRESENTE", "X", "X", "X", "X", "X")
         Verifica(Messaggi.Count = 1 AndAlso Messaggi(0) <> "Dati mancanti", "stored tense: " & String.Join("|", Messaggi))
         Verifica(RigheDelTempo("AMARE", "IMPERATIVO", "PRESENTE").Count = 5, "IMPERATIVO rows")
+        ' The database refuses the NOI row: the other five are stored and the user is told.
+        Dim file As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DB", "Verbi.accdb")
+        Sqlite(file, "CREATE TRIGGER Rifiuta BEFORE INSERT ON VERBI WHEN NEW.PERSONA = 'NOI' BEGIN SELECT RAISE(ABORT, 'rifiutato'); END;")
+        Try
+            Inserisci("CANTARE", "Modo INDICATIVO", "Tempo PRESENTE", "CANTO", "CANTI", "CANTA", "CANTIAMO", "CANTATE", "CANTANO")
+        Finally
+            Sqlite(file, "DROP TRIGGER Rifiuta;")
+        End Try
+        Dim salvate = RigheDelTempo("CANTARE", "INDICATIVO", "PRESENTE").Count
+        Cancella("CANTARE", "INDICATIVO", "PRESENTE")
+        Verifica(salvate = 5 AndAlso Messaggi.Count = 1 AndAlso Messaggi(0).Contains("NOI"), salvate & " rows, messages " & String.Join("|", Messaggi))
     End Sub
 
 End Module

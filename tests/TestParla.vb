@@ -53,10 +53,16 @@ Module TestParla
                    passi.Add(pulsante.Text & If(Attendi(Function() barra.Value <> fermo, 10000), " moves", " still"))
                    Attendi(Function() pulsante.Text = "PLAY", 15000)
                    passi.Add(pulsante.Text & If(barra.Value = barra.Maximum, " end", " " & barra.Value))
+                   ' PLAY again after a pause ended by STOP.
+                   pulsante.PerformClick()
+                   pulsante.PerformClick()
+                   f.Controls.OfType(Of Button)().First(Function(b) b.Text = "STOP").PerformClick()
+                   pulsante.PerformClick()
+                   passi.Add(pulsante.Text & If(Attendi(Function() barra.Value > 0, 10000), " moves", " still"))
                    f.Close()
                    Return True
                End Function)
-        Verifica(passi.SequenceEqual({"PAUSA moves", "RIPRENDI still", "PAUSA moves", "PLAY end"}), String.Join(", ", passi))
+        Verifica(passi.SequenceEqual({"PAUSA moves", "RIPRENDI still", "PAUSA moves", "PLAY end", "PAUSA moves"}), String.Join(", ", passi))
     End Sub
 
     Public Sub EsciChiude()

@@ -31,4 +31,31 @@ Module TestVerifica
         Verifica(esito = "Hai fatto 2 errori" AndAlso mostrate = "4,5", esito & ", shown " & mostrate)
     End Sub
 
+    ''' <summary>Ten questions on a table of six rows, in a process of its own (see Programma).</summary>
+    Public Sub DieciDomandeSuSeiRighe()
+        Dim file As String = CreaDataBase("Sei.accdb", "('VEDERE', 'SECONDA', 'INDICATIVO', 'PRESENTE', 'IO', 'VEDO'), ('VEDERE', 'SECONDA', 'INDICATIVO', 'PRESENTE', 'TU', 'VEDI'), " &
+            "('VEDERE', 'SECONDA', 'INDICATIVO', 'PRESENTE', 'EGLI', 'VEDE'), ('VEDERE', 'SECONDA', 'INDICATIVO', 'PRESENTE', 'NOI', 'VEDIAMO'), " &
+            "('VEDERE', 'SECONDA', 'INDICATIVO', 'PRESENTE', 'VOI', 'VEDETE'), ('VEDERE', 'SECONDA', 'INDICATIVO', 'PRESENTE', 'ESSI', 'VEDONO')")
+        Verbi_Bis.My.MySettings.Default.StringaDiConnessione = Verbi_Bis.InterrogazioniDB.DammiStringaConnessione(file)
+        Dim menu = Principale().VerificaToolStripMenuItem
+        Dim pannelli As Integer = 0
+        Esegui(Sub() menu.PerformClick(),
+               Function(f)
+                   Dim verifica = TryCast(f, Verbi_Bis.FrmVerifica)
+                   If verifica Is Nothing Then Return False
+                   verifica.ToolStripMenuD10.PerformClick()
+                   verifica.STARTToolStripMenuItem.PerformClick()
+                   pannelli = verifica.Controls.OfType(Of Panel)().Count()
+                   verifica.Close()
+                   Return True
+               End Function)
+        IO.File.Delete(file)
+        Console.WriteLine(pannelli)
+    End Sub
+
+    Public Sub PiuDomandeCheRighe()
+        Dim uscita As String = Processo("--sei-righe")
+        Verifica(uscita = "10", "panels " & uscita)
+    End Sub
+
 End Module
