@@ -1,7 +1,8 @@
 ' Shows a fixed-size modal prompt and returns what the user typed. Attiva records the caller form,
 ' message and masking choice, builds the dialog through PrimaVolta, then blocks on ShowDialog,
 ' reads the text box and disposes the dialog. Enter closes through Arresta and keeps the text.
-' Escape clears the text first. Closing the window any other way leaves Xpremuta set, so Chiuso clears the text.
+' Escape clears the text first. Closing the window any other way leaves Xpremuta set, so Chiuso
+' clears the text.
 Imports System.Drawing
 Imports System.Windows.Forms
 

@@ -87,7 +87,8 @@ Public Class FrmVerifica
 
     ''' <summary>
     ''' Walks backwards so each Dispose, which also removes the control, does not shift indices
-    ''' still to visit; index 0 is never reached, and given the designer order that is LbTempo. MenuStrip1 is kept by name.
+    ''' still to visit; index 0 is never reached, and given the designer order that is LbTempo.
+    ''' MenuStrip1 is kept by name.
     ''' </summary>
     Private Sub svuotaTutto()
         Try
