@@ -32,7 +32,7 @@ Partial Class FrmVisualizza
         Me.LabelVOI = New System.Windows.Forms.Label()
         Me.LabelNOI = New System.Windows.Forms.Label()
         Me.LabelEGLI = New System.Windows.Forms.Label()
-        Me.LalbelTU = New System.Windows.Forms.Label()
+        Me.LabelTU = New System.Windows.Forms.Label()
         Me.LabelIO = New System.Windows.Forms.Label()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
@@ -94,7 +94,7 @@ Partial Class FrmVisualizza
         Me.Panel1.Controls.Add(Me.LabelVOI)
         Me.Panel1.Controls.Add(Me.LabelNOI)
         Me.Panel1.Controls.Add(Me.LabelEGLI)
-        Me.Panel1.Controls.Add(Me.LalbelTU)
+        Me.Panel1.Controls.Add(Me.LabelTU)
         Me.Panel1.Controls.Add(Me.LabelIO)
         Me.Panel1.Controls.Add(Me.Label6)
         Me.Panel1.Controls.Add(Me.Label5)
@@ -153,16 +153,16 @@ Partial Class FrmVisualizza
         Me.LabelEGLI.Size = New System.Drawing.Size(0, 35)
         Me.LabelEGLI.TabIndex = 8
         '
-        'LalbelTU
+        'LabelTU
         '
-        Me.LalbelTU.AutoSize = True
-        Me.LalbelTU.Font = New System.Drawing.Font("Tempus Sans ITC", 19.8!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LalbelTU.ForeColor = System.Drawing.Color.Red
-        Me.LalbelTU.Location = New System.Drawing.Point(105, 72)
-        Me.LalbelTU.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
-        Me.LalbelTU.Name = "LalbelTU"
-        Me.LalbelTU.Size = New System.Drawing.Size(0, 35)
-        Me.LalbelTU.TabIndex = 7
+        Me.LabelTU.AutoSize = True
+        Me.LabelTU.Font = New System.Drawing.Font("Tempus Sans ITC", 19.8!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelTU.ForeColor = System.Drawing.Color.Red
+        Me.LabelTU.Location = New System.Drawing.Point(105, 72)
+        Me.LabelTU.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.LabelTU.Name = "LabelTU"
+        Me.LabelTU.Size = New System.Drawing.Size(0, 35)
+        Me.LabelTU.TabIndex = 7
         '
         'LabelIO
         '
@@ -299,7 +299,7 @@ Partial Class FrmVisualizza
     Friend WithEvents LabelVOI As System.Windows.Forms.Label
     Friend WithEvents LabelNOI As System.Windows.Forms.Label
     Friend WithEvents LabelEGLI As System.Windows.Forms.Label
-    Friend WithEvents LalbelTU As System.Windows.Forms.Label
+    Friend WithEvents LabelTU As System.Windows.Forms.Label
     Friend WithEvents LabelIO As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label

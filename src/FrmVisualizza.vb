@@ -57,8 +57,8 @@ Public Class FrmVisualizza
 
         End Try
         Try
-            If LalbelTU.Visible = True Then
-                parla.LeggiTesto(LalbelTU.Text, Me, "")
+            If LabelTU.Visible = True Then
+                parla.LeggiTesto(LabelTU.Text, Me, "")
             End If
         Catch ex As Exception
 
@@ -271,7 +271,7 @@ Public Class FrmVisualizza
                     Case "IO"
                         LabelIO.Text = .Rows(riga).Cells.Item("CONIUGATO").Value
                     Case "TU"
-                        LalbelTU.Text = .Rows(riga).Cells.Item("CONIUGATO").Value
+                        LabelTU.Text = .Rows(riga).Cells.Item("CONIUGATO").Value
                     ' Rows with an empty PERSONA also land in LabelEGLI, the only form label the
                     ' INFINITO, PARTICIPIO and GERUNDIO case below leaves visible.
                     Case "EGLI", "" ' ho messo anche vuoto non si sa mai
@@ -288,7 +288,7 @@ Public Class FrmVisualizza
                 Select Case CmbModo.SelectedItem
                     Case "IMPERATIVO"
                         LabelIO.Visible = False
-                        LalbelTU.Visible = True
+                        LabelTU.Visible = True
                         LabelNOI.Visible = True
                         LabelVOI.Visible = True
                         LabelESSI.Visible = True
@@ -360,7 +360,7 @@ Public Class FrmVisualizza
     ''' Shared by the six form labels; only a right-click opens the menu, at the cursor's screen
     ''' position.
     ''' </summary>
-    Private Sub LabelESSI_MouseClick(sender As Object, e As MouseEventArgs) Handles LabelESSI.MouseClick, LabelEGLI.MouseClick, LabelNOI.MouseClick, LabelVOI.MouseClick, LabelIO.MouseClick, LalbelTU.MouseClick
+    Private Sub LabelESSI_MouseClick(sender As Object, e As MouseEventArgs) Handles LabelESSI.MouseClick, LabelEGLI.MouseClick, LabelNOI.MouseClick, LabelVOI.MouseClick, LabelIO.MouseClick, LabelTU.MouseClick
 
         If e.Button <> Windows.Forms.MouseButtons.Right Then
             Exit Sub
@@ -379,7 +379,7 @@ Public Class FrmVisualizza
         Dim modo As String = ""
         Dim verbo As String = ""
 
-        ' Works out the person from the label name, e.g. "LalbelTU" upper-cased contains "TU", so
+        ' Works out the person from the label name, e.g. "LabelTU" upper-cased contains "TU", so
         ' persona is "TU"; no shown label name matches more than one test.
         With oggettoModificare
             If .Name.ToUpper.Contains("IO") = True Then

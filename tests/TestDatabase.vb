@@ -61,12 +61,12 @@ Module TestDatabase
                            verbi = vista.cmbVerbi.Items.Cast(Of String)().OrderBy(Function(v) v).ToList()
                            modi = vista.CmbModo.Items.Cast(Of String)().OrderBy(Function(m) m).ToList()
                            scelta = {vista.cmbVerbi.Text, vista.CmbModo.Text, vista.CmbTempo.Text}
-                           tu = vista.LalbelTU.Text
+                           tu = vista.LabelTU.Text
                            ' The imperative after the infinitive, which shows one form alone.
                            vista.cmbVerbi.SelectedItem = "AMARE"
                            vista.CmbModo.SelectedItem = "INFINITO"
                            vista.CmbModo.SelectedItem = "IMPERATIVO"
-                           imperativo = String.Join(",", {vista.LabelIO, vista.LalbelTU, vista.LabelEGLI, vista.LabelNOI, vista.LabelVOI, vista.LabelESSI}.Where(Function(l) l.Visible).Select(Function(l) l.Text))
+                           imperativo = String.Join(",", {vista.LabelIO, vista.LabelTU, vista.LabelEGLI, vista.LabelNOI, vista.LabelVOI, vista.LabelESSI}.Where(Function(l) l.Visible).Select(Function(l) l.Text))
                        End Sub)
         Verifica(verbi.SequenceEqual({"AMARE", "DORMIRE", "TEMERE"}), "verbs " & String.Join(",", verbi))
         Verifica(modi.SequenceEqual({"IMPERATIVO", "INDICATIVO", "INFINITO"}), "moods " & String.Join(",", modi))
@@ -78,13 +78,13 @@ Module TestDatabase
         Dim scelta As String() = Nothing, prima As String = Nothing, dopo As String = Nothing
         ApriVisualizza(Sub(vista)
                            scelta = {vista.cmbVerbi.Text, vista.CmbModo.Text, vista.CmbTempo.Text}
-                           prima = vista.LalbelTU.Text
-                           Premi(vista.LalbelTU, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                           prima = vista.LabelTU.Text
+                           Premi(vista.LabelTU, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                            Esegui(Sub() Premi(vista.contexModifica, "OnClick", EventArgs.Empty), Function(f) Scrivi(f, prima.ToLower() & "!"))
-                           dopo = vista.LalbelTU.Text
+                           dopo = vista.LabelTU.Text
                        End Sub)
         Dim ancora As String = Nothing
-        ApriVisualizza(Sub(vista) ancora = vista.LalbelTU.Text)
+        ApriVisualizza(Sub(vista) ancora = vista.LabelTU.Text)
         Dim salvata = Forma(scelta(0), scelta(1), scelta(2), "TU")
         Verbi_Bis.InterrogazioniDB.modificaDb(Verbi_Bis.My.MySettings.Default.StringaDiConnessione, prima, scelta(0), scelta(1), scelta(2), "TU")
         Verifica(dopo = prima & "!" AndAlso ancora = dopo AndAlso salvata = dopo, prima & " > " & dopo & " > " & ancora & " > " & salvata)
