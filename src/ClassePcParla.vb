@@ -298,24 +298,24 @@ Public Class ClassePcParla
     Private Sub CaricaRate()
         CmbRate.Items.Clear()
         Dim Count As Integer
-        Dim Volore As Double
+        Dim Valore As Double
         Dim Testo1, Testo2, Testo3 As String
-        Volore = 0.0
+        Valore = 0.0
         For Count = 0 To 9
-            Volore += 0.000001
-            Testo1 = Format(Volore, "##0.000000")
+            Valore += 0.000001
+            Testo1 = Format(Valore, "##0.000000")
             CmbRate.Items.Add(Testo1)
         Next
-        Volore = 0.0
+        Valore = 0.0
         For Count = 0 To 9
-            Volore += 0.1
-            Testo2 = Format(Volore, "##0.000")
+            Valore += 0.1
+            Testo2 = Format(Valore, "##0.000")
             CmbRate.Items.Add(Testo2)
         Next
-        Volore = 0.0
+        Valore = 0.0
         For Count = 0 To 3
-            Volore += 1
-            Testo3 = Format(Volore, "##0.000")
+            Valore += 1
+            Testo3 = Format(Valore, "##0.000")
             CmbRate.Items.Add(Testo3)
         Next
         CmbRate.SelectedIndex = 0

@@ -92,9 +92,9 @@ Public Class FrmVerifica
     ''' </summary>
     Private Sub svuotaTutto()
         Try
-            For MyCOntrol = Me.Controls.Count - 1 To 1 Step -1
-                If Not Controls(MyCOntrol).Name = MenuStrip1.Name Then
-                    Me.Controls(MyCOntrol).Dispose()
+            For indice = Me.Controls.Count - 1 To 1 Step -1
+                If Not Controls(indice).Name = MenuStrip1.Name Then
+                    Me.Controls(indice).Dispose()
                 End If
             Next
         Catch ex As Exception

@@ -97,8 +97,8 @@ Module Modulo_Formatta_Tabella
     ''' the mood, tense, person and verb given to the modal quiz form.
     ''' </summary>
     Public Sub Interroga(sender As Object)
-        Dim inside As New FinestraInput
-        Dim verboDaInterrogare As String = inside.Attiva(False, "Insersci il verbo Coniugato", sender).Trim()
+        Dim finestra As New FinestraInput
+        Dim verboDaInterrogare As String = finestra.Attiva(False, "Insersci il verbo Coniugato", sender).Trim()
         If verboDaInterrogare = "" Then Exit Sub
         CaricaTabelleDati(TabellaDati, Query.TrovaDaConiugato(verboDaInterrogare), My.Settings.StringaDiConnessione)
         If TabellaDati.Rows.Count > 0 Then
