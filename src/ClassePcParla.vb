@@ -224,7 +224,7 @@ Public Class ClassePcParla
         Next
         FrmLeggi.Height += N
         Dim Sposta As Integer
-        Sposta = Int(FrmLeggi.Width - Barra.Width) / 2
+        Sposta = (FrmLeggi.Width - Barra.Width) / 2
         Sposta = Barra.Location.X - Sposta + 10
         For Each Elemento As Control In FrmLeggi.Controls
             Elemento.Location = New Point(Elemento.Location.X - Sposta, Elemento.Location.Y)
@@ -299,24 +299,20 @@ Public Class ClassePcParla
         CmbRate.Items.Clear()
         Dim Count As Integer
         Dim Valore As Double
-        Dim Testo1, Testo2, Testo3 As String
         Valore = 0.0
         For Count = 0 To 9
             Valore += 0.000001
-            Testo1 = Format(Valore, "##0.000000")
-            CmbRate.Items.Add(Testo1)
+            CmbRate.Items.Add(Format(Valore, "##0.000000"))
         Next
         Valore = 0.0
         For Count = 0 To 9
             Valore += 0.1
-            Testo2 = Format(Valore, "##0.000")
-            CmbRate.Items.Add(Testo2)
+            CmbRate.Items.Add(Format(Valore, "##0.000"))
         Next
         Valore = 0.0
         For Count = 0 To 3
             Valore += 1
-            Testo3 = Format(Valore, "##0.000")
-            CmbRate.Items.Add(Testo3)
+            CmbRate.Items.Add(Format(Valore, "##0.000"))
         Next
         CmbRate.SelectedIndex = 0
     End Sub
@@ -370,7 +366,7 @@ Public Class ClassePcParla
                 Exit For
             End If
         Next
-        Return Nome 'punto primo controllo
+        Return Nome
     End Function
     ''' <summary>
     ''' Order matters here. Voices and rates must be loaded before a voice and rate can be picked,
@@ -406,7 +402,6 @@ Public Class ClassePcParla
         Parla.SpeakAsync(Testo)
     End Sub
     Public Sub Arresta()
-        ' punto 5 
         Parla.SpeakAsyncCancelAll()
     End Sub
     ''' <summary>
@@ -414,9 +409,7 @@ Public Class ClassePcParla
     ''' same order. Selecting index 0 triggers Riparti, which inizio stops.
     ''' </summary>
     Private Sub StampaVoci()
-        Dim ListaVoci As New List(Of InstalledVoice)
-        ListaVoci = Parla.GetInstalledVoices.ToList
-        For Each Voce In ListaVoci
+        For Each Voce In Parla.GetInstalledVoices
             Voci.Add(Voce.VoiceInfo)
         Next
         For Each TmpVoci In Voci
@@ -430,7 +423,7 @@ Public Class ClassePcParla
     ''' </summary>
     Private Sub Parla_SpeakCompleted(ByVal sender As Object, ByVal e As System.Speech.Synthesis.SpeakCompletedEventArgs) Handles Parla.SpeakCompleted
         If Annullato = False Or Not BottoneSchiacciato Then
-            If Barra.Value >= Barra.Maximum * 100 / 100 Then
+            If Barra.Value >= Barra.Maximum Then
                 Barra.Value = Barra.Maximum
                 BtPausa.Text = "PLAY"
             End If
@@ -532,9 +525,7 @@ L0:
     ''' there even when the player was stopped.
     ''' </summary>
     Private Sub Barra_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Barra.MouseClick
-        Dim Max As Integer = Barra.Maximum
-        Dim larg As Integer = Barra.Width
-        Barra.Value = e.X * Max / larg
+        Barra.Value = e.X * Barra.Maximum / Barra.Width
         BtPausa.Text = "PAUSA"
         Riparti()
     End Sub

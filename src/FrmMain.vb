@@ -3,8 +3,6 @@
 ' default instance, or hands off to Interroga. Choosing another database saves a connection string
 ' built from the picked file into the user settings, then restarts the application so the new
 ' string is read from startup.
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.Rebar
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.ToolBar
 Public Class FrmMain
 
     Private Sub FrmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -82,7 +82,6 @@ Public Class FrmVerifica
                 LbTempo.Text = "10:00"
                 Tempo = 10 * 60
         End Select
-        temp = Nothing
     End Sub
 
     ''' <summary>
@@ -323,7 +322,6 @@ Public Class FrmVerifica
             Case ToolStripMenuD10.Name
                 Npannelli = 10
         End Select
-        temp = Nothing
 
     End Sub
 

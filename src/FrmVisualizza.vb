@@ -156,9 +156,6 @@ Public Class FrmVisualizza
             .Icon = FrmMain.Icon
         End With
 
-        With cmbVerbi
-        End With
-
         Call caricaCmb()
         With Panel1
             ' Centres Panel1 in the window, 10 pixels lower; the halves are Doubles that are

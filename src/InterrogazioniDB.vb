@@ -297,7 +297,6 @@ Module InterrogazioniDB
     Public Function dammiNomeTabellaDb(stringaDiConnessione As Object) As String
         Dim oleDbConn As New OleDbConnection()
         oleDbConn.ConnectionString = stringaDiConnessione
-        Dim comm As New OleDbCommand()
         Try
             oleDbConn.Open()
         Catch ex As Exception
@@ -310,8 +309,6 @@ Module InterrogazioniDB
             ErroreConnessioneDB = True
             Return "ERRORE"
         End Try
-
-        comm.Connection = oleDbConn
 
         Dim db As DataTable = oleDbConn.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
         oleDbConn.Close()
