@@ -1,10 +1,10 @@
-' Reads a text aloud with System.Speech, either at once through LeggiTesto or inside a modal
-' window that LeggiTesto1 builds with PreparaForm. The progress bar's value is the character
-' offset into the text. SpeakProgress sets it to the synthesizer's position plus Indice, and
-' Riparti restarts speech from it by cancelling and speaking the rest of the text. The skip
-' buttons, clicks on the bar, and changes of voice, rate and volume all move the bar or a setting
-' and then call Riparti. The caption of BtPausa ("PLAY", "PAUSA", "RIPRENDI") is the player state
-' that these handlers test.
+' Reads a text aloud with System.Speech, either at once through LeggiTesto or inside a modal window
+' that LeggiTestoInFinestra builds with PreparaForm. The progress bar's value is the character
+' offset into the text. SpeakProgress sets it to the synthesizer's position plus Indice, and Riparti
+' restarts speech from it by cancelling and speaking the rest of the text. The skip buttons, clicks
+' on the bar, and changes of voice, rate and volume all move the bar or a setting and then call
+' Riparti. The caption of BtPausa ("PLAY", "PAUSA", "RIPRENDI") is the player state that these
+' handlers test.
 Imports System.Speech.Synthesis
 Imports System.Windows.Forms
 Imports System
@@ -50,7 +50,7 @@ Public Class ClassePcParla
     WithEvents CmbRate As New ComboBox
     Dim Voci As New List(Of VoiceInfo)
     ''' <summary>
-    ''' True from LeggiTesto1 until every control is on the form. Filling the combos raises
+    ''' True from LeggiTestoInFinestra until every control is on the form. Filling the combos raises
     ''' SelectedIndexChanged, and this flag makes Riparti ignore those events.
     ''' </summary>
     Dim inizio As Boolean
@@ -373,7 +373,7 @@ Public Class ClassePcParla
     ''' and PreparaForm comes last because it blocks until the window closes. On Error Resume Next
     ''' skips any failing setting and goes on.
     ''' </summary>
-    Public Sub LeggiTesto1(ByVal Testo As String, ByVal FrmChiamante As Form, Optional ByVal NomeFile As String = "")
+    Public Sub LeggiTestoInFinestra(ByVal Testo As String, ByVal FrmChiamante As Form, Optional ByVal NomeFile As String = "")
         Annullato = False
         inizio = True
         NomeFileLetto = NomeFile  'nome del file che viene chiuso 21.03.14

@@ -143,8 +143,7 @@ Module InterrogazioniDB
         Dim nomeTabella As String = dammiNomeTabellaDb(stringaDiConnessione)
         Dim query As String = "SELECT DISTINCT Raccoglitore FROM " & nomeTabella & " WHERE id=" & id
         Dim nomeColonna As String = "Raccoglitore"
-        Dim stringaDiConnessione2 As String = My.Settings.StringaDiConnessione
-        Dim oleDbConn As New OleDbConnection(stringaDiConnessione2)
+        Dim oleDbConn As New OleDbConnection(My.Settings.StringaDiConnessione)
         oleDbConn.Open()
         Dim oleDbComm As New OleDbCommand(query, oleDbConn)
         Dim oleDbDataAdper As New OleDbDataAdapter
@@ -174,8 +173,7 @@ Module InterrogazioniDB
     Public Function ElementoEsistente(ByRef Modo As String, ByRef Tempo As String, stringaDiConnessione As String) As Boolean
         Dim nomeTabella As String = dammiNomeTabellaDb(stringaDiConnessione)
         Dim query As String = "SELECT * FROM [" & nomeTabella & "] WHERE ([TEMPO] = '" & Replace(Tempo, "'", "''") & "') AND ([MODO] = '" & Replace(Modo, "'", "''") & "')"
-        Dim stringaDiConnessione2 As String = My.Settings.StringaDiConnessione
-        Dim oleDbConn As New OleDbConnection(stringaDiConnessione2)
+        Dim oleDbConn As New OleDbConnection(My.Settings.StringaDiConnessione)
         oleDbConn.Open()
         Dim oleDbComm As New OleDbCommand(query, oleDbConn)
         Dim oleDbDataAdper As New OleDbDataAdapter

@@ -38,7 +38,7 @@ Module TestParla
 
     Public Sub LettorePlayPausaRiprendi()
         Dim passi As New List(Of String)
-        Esegui(Sub() Call New Verbi_Bis.ClassePcParla().LeggiTesto1("io amo, tu ami, egli ama, noi amiamo, voi amate, essi amano", Principale()),
+        Esegui(Sub() Call New Verbi_Bis.ClassePcParla().LeggiTestoInFinestra("io amo, tu ami, egli ama, noi amiamo, voi amate, essi amano", Principale()),
                Function(f)
                    If Not f.Text.StartsWith("Leggi File") Then Return False
                    Dim pulsante = f.Controls.OfType(Of Button)().First(Function(b) b.Text = "PLAY")
